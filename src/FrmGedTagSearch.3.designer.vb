@@ -1,0 +1,57 @@
+Partial Class FrmGedTagSearch
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblTagT3 As System.Windows.Forms.Label
+    Friend WithEvents txtTag23 As System.Windows.Forms.TextBox
+    Friend WithEvents txtTag33 As System.Windows.Forms.TextBox
+    Friend WithEvents chkLinesInFile As System.Windows.Forms.CheckBox
+    Friend WithEvents chkGspFiles As System.Windows.Forms.CheckBox
+    Friend WithEvents rdbNoOut As System.Windows.Forms.RadioButton
+    Friend WithEvents chkSpecials As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlOut As System.Windows.Forms.Panel
+    Friend WithEvents chkTagOut As System.Windows.Forms.CheckBox
+    Friend WithEvents nudFunde As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblFunde As System.Windows.Forms.Label
+    Friend WithEvents chkOutJo1Tag As System.Windows.Forms.CheckBox
+    Friend WithEvents tabDatei As System.Windows.Forms.TabPage
+    Friend WithEvents clbFile As System.Windows.Forms.CheckedListBox
+    Friend WithEvents lblCheck As System.Windows.Forms.Label
+    Friend WithEvents cmdCheck As System.Windows.Forms.Button
+    Friend WithEvents cmdHilfe As System.Windows.Forms.Button
+    Friend WithEvents tabXmp As System.Windows.Forms.TabPage
+    Friend WithEvents lblTagXmp26 As System.Windows.Forms.Label
+    Friend WithEvents lblTagXmp24 As System.Windows.Forms.Label
+    Friend WithEvents lblTagXmp23 As System.Windows.Forms.Label
+    Friend WithEvents lblTagXmp22 As System.Windows.Forms.Label
+    Friend WithEvents lblTagXmp21 As System.Windows.Forms.Label
+    Friend WithEvents lblTagXmp1 As System.Windows.Forms.Label
+    Friend WithEvents chkOther As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSuppText As System.Windows.Forms.CheckBox
+    Friend WithEvents lblTagXmp27 As System.Windows.Forms.Label
+    Friend WithEvents lblTagXmp25 As System.Windows.Forms.Label
+    Friend WithEvents grpGtsDatei As System.Windows.Forms.GroupBox
+    Friend WithEvents txtGtsDatei As System.Windows.Forms.TextBox
+    Friend WithEvents cmdGtsSpeicher As System.Windows.Forms.Button
+    Friend WithEvents cmdGtsLade As System.Windows.Forms.Button
+    Friend WithEvents fileSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents cmdSortColUp As System.Windows.Forms.Button
+    Friend WithEvents cmbRec12 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec11 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec42 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec41 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec32 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec31 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec22 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec21 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdLoeTag4 As System.Windows.Forms.Button
+    Friend WithEvents cmdLoeTag3 As System.Windows.Forms.Button
+    Friend WithEvents cmdLoeTag2 As System.Windows.Forms.Button
+    Friend WithEvents cmdLoeTag1 As System.Windows.Forms.Button
+    Friend WithEvents lblTagXmp28 As System.Windows.Forms.Label
+    Friend WithEvents cmbRec62 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec61 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec52 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRec51 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdLoeTag6 As System.Windows.Forms.Button
+    Friend WithEvents cmdLoeTag5 As System.Windows.Forms.Button
+End Class
