@@ -5,93 +5,13 @@ Imports OFB_Base
 Partial Public Class FrmGedTagSearch
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txtTag61 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag63 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag62 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag51 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag53 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag52 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag64 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag54 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag44 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag14 As System.Windows.Forms.TextBox
-    Friend WithEvents lblTagT4 As System.Windows.Forms.Label
-    Friend WithEvents txtTag24 As System.Windows.Forms.TextBox
-    Friend WithEvents txtTag34 As System.Windows.Forms.TextBox
-    Friend WithEvents lblTagXmp29 As System.Windows.Forms.Label
-    Friend WithEvents chkBirt As System.Windows.Forms.CheckBox
-
-    Private Sub TxtTag61_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTag61.GotFocus
-    End Sub
-
-    ''' <summary>
-    ''' Rows 5 and 6 also refresh on EnabledChanged for their first three tag boxes, while the
-    ''' fourth column reacts only to text changes.
-    ''' </summary>
-    Private Sub TxtTag61_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag61.TextChanged,
-        txtTag61.EnabledChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag63_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag63.TextChanged,
-        txtTag63.EnabledChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag62_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag62.TextChanged,
-        txtTag62.EnabledChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag51_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTag51.GotFocus
-    End Sub
-
-    Private Sub TxtTag51_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag51.TextChanged,
-        txtTag51.EnabledChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag53_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag53.TextChanged,
-        txtTag53.EnabledChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag52_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag52.TextChanged,
-        txtTag52.EnabledChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag64_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag64.TextChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag54_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag54.TextChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag44_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag44.TextChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag14_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag14.TextChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag24_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag24.TextChanged
-        SetTagVis()
-    End Sub
-
-    Private Sub TxtTag34_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTag34.TextChanged
-        SetTagVis()
-    End Sub
-
     Private Sub FrmGedTagSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sErr As String = ""
         Dim lLiz As Integer
         Dim sTxt As String
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
-        ' This drops the last path segment, so sAppDir must contain a backslash.
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        ' This drops the file name, with "\" on Windows as with "/" under Mono.
+        sAppDir = Path.GetDirectoryName(sAppDir)
         ' The user folder's subfolder depends on whether OFB.exe sits beside the application.
         sUsrDir &= IIf(System.IO.File.Exists(sAppDir & "\OFB.exe"), "\OFB", "\GedcomSerPro")   ' Ergänzung user-Dir
         Base.DefineDirs_Lng(sAppDir, sUsrDir, ProjectAppDir, ProjectLngDir, sIniDir, sLngDir, boIniUsrDir, sGedLng, "g"c)

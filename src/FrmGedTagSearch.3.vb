@@ -1,5 +1,5 @@
 Imports System.Math
-Imports OFBB
+Imports OFB_Base
 Partial Public Class FrmGedTagSearch
    Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports Base
+Imports OFB_Base
 
 Partial Public Class FrmGedTagSearch
     Inherits System.Windows.Forms.Form
@@ -94,7 +94,7 @@ Partial Public Class FrmGedTagSearch
             If fileSave.ShowDialog = DialogResult.OK Then
 
                 sUgtsFile = fileSave.FileName
-                txtGtsDatei.Text = BuildShortPath(sUgtsFile, txtGtsDatei.Width, txtGtsDatei.Font)
+                txtGtsDatei.Text = Base.BuildShortPath(sUgtsFile, txtGtsDatei.Width, txtGtsDatei.Font)
                 PutUgtsData()
 
                 ' Resetting the snapshot after saving means the change check compares against the
@@ -106,7 +106,7 @@ Partial Public Class FrmGedTagSearch
 
         Catch ex As Exception
 
-            MessageBox.Show(InsDat(lMs(6), "UgtsSpeicher", "PutUgtsData", "", "") + ex.Message, lMs(8), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Base.InsDat(lMs(6), "UgtsSpeicher", "PutUgtsData", "", "") + ex.Message, lMs(8), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Refresh()
 
         End Try
@@ -130,7 +130,7 @@ Partial Public Class FrmGedTagSearch
 
         If fileLade.ShowDialog = DialogResult.OK Then
             sUgtsFile = fileLade.FileName
-            txtGtsDatei.Text = BuildShortPath(sUgtsFile, txtGtsDatei.Width, txtGtsDatei.Font)
+            txtGtsDatei.Text = Base.BuildShortPath(sUgtsFile, txtGtsDatei.Width, txtGtsDatei.Font)
             GetUgtsData()
         Else
             WriteTss(lMs(9))
@@ -146,11 +146,11 @@ Partial Public Class FrmGedTagSearch
 
 
         ' Originaldatei überprüfen und ggf. erneuern
-        Dim boSaveAfterReading As Boolean = IsLastSaveOlderThan(iDaysSave, sUgtsFile)
+        Dim boSaveAfterReading As Boolean = Base.IsLastSaveOlderThan(iDaysSave, sUgtsFile)
         Dim boSave As Boolean
 
         ' The file is converted first because it is then read as UTF-8.
-        CheckAndConvert2Utf8N(sUgtsFile, True)
+        Base.CheckAndConvert2Utf8N(sUgtsFile, True)
 
         ' The form is reset before the stored values are applied.
         InitFormData()
@@ -208,7 +208,7 @@ Partial Public Class FrmGedTagSearch
         Try
             oFiW = New IO.StreamWriter(sUgtsFile, False, System.Text.Encoding.UTF8)
         Catch ex As Exception
-            MessageBox.Show(InsDat(lMs(6), "PutUgtsData", "New Streamwriter", "", "") + vbCrLf + ex.Message + vbCrLf + lMs(7), lMs(8), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Base.InsDat(lMs(6), "PutUgtsData", "New Streamwriter", "", "") + vbCrLf + ex.Message + vbCrLf + lMs(7), lMs(8), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
@@ -238,13 +238,13 @@ Partial Public Class FrmGedTagSearch
 
         If IsReady4Start() Then
             ' The counter starts at "0 of 0" until files are listed.
-            lblCheck.Text = InsDat(lMs(55), 0, 0, "", "") ' Check-Anzeige: Dateien geprüft X von y
+            lblCheck.Text = Base.InsDat(lMs(55), 0, 0, "", "") ' Check-Anzeige: Dateien geprüft X von y
             clbFile.Items.Clear()
             lstResult.Items.Clear()
             InitSearch()
 
             sTxt = lMs(28) ' In folgenden Verzeichnissen werden alle Dateien
-            sTxt += InsDat(lMs(32), txtStartFold.Text, "", "", "") ' "In Directory ""$1"""
+            sTxt += Base.InsDat(lMs(32), txtStartFold.Text, "", "", "") ' "In Directory ""$1"""
             If iSubPath > 0 Then
                 sTxt += lMs(29) ' "mit der Maßgabe ""$1"""
                 For i = 0 To iSubPath - 1
@@ -280,7 +280,7 @@ Partial Public Class FrmGedTagSearch
 
             ' With no files, WriteLog2Srch writes no log, and the search stops here.
             If a2SrchFile.Count = 0 Then
-                WriteTss(InsDat(lMs(1), txtStartFold.Text, "", "", ""))
+                WriteTss(Base.InsDat(lMs(1), txtStartFold.Text, "", "", ""))
                 Exit Sub
             End If
 
@@ -296,7 +296,7 @@ Partial Public Class FrmGedTagSearch
         IsFolderThere = (txtStartFold.Text.Length > 0) AndAlso IO.Directory.Exists(txtStartFold.Text)
 
         If Not IsFolderThere Then
-            WriteTss(InsDat(lMs(0), txtStartFold.Text, "", "", "")) '  "Startverzeichnis '$1' nicht vorhanden!"
+            WriteTss(Base.InsDat(lMs(0), txtStartFold.Text, "", "", "")) '  "Startverzeichnis '$1' nicht vorhanden!"
         End If
 
         Me.txtStartFold.BackColor = IIf(IsFolderThere, System.Drawing.SystemColors.Control, Color.Pink)
@@ -433,7 +433,7 @@ Partial Public Class FrmGedTagSearch
 
             ' The log is recreated for each search and holds only this run.
             If IO.File.Exists(sFiLog) Then IO.File.Delete(sFiLog)
-            oFiLog = FileOpen4Write(sFiLog, True)
+            oFiLog = Base.FileOpen4Write(sFiLog, True)
             oFiLog.WriteLine(lMs(12) + Now() + lMs(13))
 
             Dim i As Integer
@@ -444,11 +444,11 @@ Partial Public Class FrmGedTagSearch
                 clbFile.Items.Add("  " & a2SrchFile(i))
 
             Next
-            lblCheck.Text = InsDat(lMs(55), a2SrchFile.Count, 0, "", "") ' Check-Anzeige: Dateien geprüft X von y
+            lblCheck.Text = Base.InsDat(lMs(55), a2SrchFile.Count, 0, "", "") ' Check-Anzeige: Dateien geprüft X von y
             WriteScrnLog(vbCrLf + a2SrchFile.Count.ToString + " " + lMs(47))
 
             oFiLog.Close()
-            WriteTss(InsDat(lMs(44), a2SrchFile.Count, "", "", "")) ' $1 Dateien im Vorfeld gefunden.
+            WriteTss(Base.InsDat(lMs(44), a2SrchFile.Count, "", "", "")) ' $1 Dateien im Vorfeld gefunden.
 
             ' Index 1 is the second tab, which shows the file list.
             tabMain.SelectTab(1)

@@ -3,32 +3,6 @@ Imports System.IO
 Partial Public Class FrmGedTagSearch
     Inherits System.Windows.Forms.Form
 
-    Private ReadOnly Base As OFB_Base.OFB_Base
-    Private sTagSrchN(,,) As String
-    Private bo1TagJo() As Boolean
-    Private s1TagSkip() As String
-    Private sTagJo() As String
-    Private sTagKomb() As String
-    Private iTagFnd() As Integer
-    Private iBfnd As Integer
-    Private sTxt As String
-    Private aFnd As ArrayList
-    Private boTagOut As Boolean
-    Private boTagJoOut As Boolean
-
-    Private sAus() As String
-    Private sBirt As String
-
-    Private iBuff As Integer
-    Private sBuff() As String
-
-    Private sFrst As String
-    Private xRef As String
-    Private iCntGed As Integer
-
-    Private oFiLog As StreamWriter
-
-    Private lMs() As String
 
     Private Function CheckLvl3N(idx As Integer, ByRef iB As Integer) As Boolean
         'ret: true=Suchstring matched
