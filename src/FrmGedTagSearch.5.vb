@@ -89,6 +89,49 @@ Partial Public Class FrmGedTagSearch
       GetTags2Search(5, cmbRec61.Text, cmbRec62.Text, txtTag61.Text, txtTag62.Text, txtTag63.Text, txtTag64.Text, txtTag62.Enabled, txtTag63.Enabled, txtTag64.Enabled)
    End Sub
 
+   Private Sub GetTags2Search(idx As Integer, sRec1 As String, sRec2 As String, sTag1 As String, sTag2 As String, sTag3 As String, sTag4 As String,
+                              boEn2 As Boolean, boEn3 As Boolean, boEn4 As Boolean)
+      '### Suchzeile idx aus Satzarten und Tag-Boxen übernehmen
+      Dim sTags() As String = {sTag1, sTag2, sTag3, sTag4}
+      Dim boEn() As Boolean = {True, boEn2, boEn3, boEn4}
+      Dim sSkip() As String = sTag1.Split(";"c)
+      Dim sTag As String = ""
+      Dim sMerkm As String = ""
+      ' A row counts only with a record letter of sRecCode and text in its first box.
+      For Each c As Char In sRec1 & sRec2
+         If sRecCode.IndexOf(c) > -1 AndAlso sTagType(idx).IndexOf(c) = -1 Then sTagType(idx) &= c
+      Next
+      If sTagType(idx) = "" OrElse sSkip(0).Trim() = "" Then
+         sTagType(idx) = ""
+         Exit Sub
+      End If
+      For Each c As Char In sTagType(idx)
+         Select Case c
+            Case "I"c : boInd = True : sTagTypeOut(idx) &= "+INDI"
+            Case "F"c : boFam = True : sTagTypeOut(idx) &= "+FAM"
+            Case "S"c : boSou = True : sTagTypeOut(idx) &= "+SOUR"
+            Case "L"c : boLoc = True : sTagTypeOut(idx) &= "+_LOC"
+         End Select
+      Next
+      sTagTypeOut(idx) = sTagTypeOut(idx).Substring(1)
+      ' Level-1 tags after a ";" in box 1 are skipped: "1 *;1 CHAN;1 _UID" gives ";1 CHAN;1 _UID;".
+      sTags(0) = sSkip(0)
+      For k As Integer = 1 To sSkip.Length - 1
+         s1TagSkip(idx) &= ";" & sSkip(k).Trim()
+      Next
+      If sSkip.Length > 1 Then s1TagSkip(idx) &= ";"
+      ' Each box gives "level TAG" and its criterion: "" any text, "%" none, "-" missing, "+" repeated,
+      ' else a Like pattern. Boxes 2 to 4 count only while enabled and filled.
+      For k As Integer = 0 To 3
+         If Not boEn(k) OrElse sTags(k).Trim() = "" Then Exit For
+         Base.SplitTagMerkmal(sTag, sMerkm, sTags(k).Trim(), True)
+         sTagSrchN(idx, k, 0) = sTag
+         sTagSrchN(idx, k, 1) = sMerkm
+         sTagKomb(idx) &= IIf(k = 0, sTag1.Trim(), ", " & sTags(k).Trim())
+      Next
+      bo1TagJo(idx) = sTagSrchN(idx, 0, 0) = "1 *"
+   End Sub
+
    Private Function GetTagAttr(sDat As String) As String
       If chkSuppText.Checked Then sDat = Base.GetLvlTag(sDat)
       Return sDat
