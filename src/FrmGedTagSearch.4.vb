@@ -46,11 +46,12 @@ Partial Public Class FrmGedTagSearch
         sPfNa = sAppDir + "\" + sFiNa
         sPfN2 = sIniDir + "\" + sFiNa
 
-        ' A help file in the INI folder takes priority over one in the application folder.
+        ' A help file in the INI folder takes priority over one in the application folder. It opens in
+        ' the system's default program through Base, as Mono's Process.Start opens no documents.
         If IO.File.Exists(sPfN2) Then
-            Process.Start(sPfN2)
+            Base.EditFile(sPfN2, "", lMs(8), lMs(6))
         ElseIf IO.File.Exists(sPfNa) Then
-            Process.Start(sPfNa)
+            Base.EditFile(sPfNa, "", lMs(8), lMs(6))
         Else
             WriteTss("!" + sPfN2 + lMs(52))
         End If

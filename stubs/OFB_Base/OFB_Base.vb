@@ -63,10 +63,14 @@ Public Class OFB_Base
         Return ""
     End Function
 
-    ''' <summary>Opens the file in the editor, or in the system's default program where none is set.</summary>
+    ''' <summary>
+    ''' Opens the file in the editor, or in the system's default program where none is set: xdg-open off
+    ''' Windows, as Mono's Process.Start opens no documents.
+    ''' </summary>
     Public Sub EditFile(ByVal sFile As String, ByVal sEditor As String, ByVal sCaption As String, ByVal sErrTxt As String)
         Try
             If Not File.Exists(sFile) Then Throw New FileNotFoundException(sFile)
+            If String.IsNullOrEmpty(sEditor) AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then sEditor = "xdg-open"
             If String.IsNullOrEmpty(sEditor) Then
                 Process.Start(sFile)
             Else
