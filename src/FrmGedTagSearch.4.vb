@@ -456,9 +456,9 @@ Partial Public Class FrmGedTagSearch
 
             cmdSrch.Enabled = True
             cmdSrch.Focus()
-            ' When exactly one file is found, scanning starts at once. Otherwise the user starts
-            ' it with cmdSrch.
-            If a2SrchFile.Count = 1 Then ScanFiles()
+            ' When exactly one file is found, it is checked and scanned at once, as cmdSrch does.
+            ' Otherwise the user starts it with cmdSrch.
+            If a2SrchFile.Count = 1 Then clbFile.SetItemChecked(0, True) : CmdSrch_Click(cmdSrch, EventArgs.Empty)
 
         End If
 

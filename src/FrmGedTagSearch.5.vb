@@ -284,7 +284,7 @@ SuchNext1:
                s1 = oFiR.ReadLine()
                ' A limit of 0 means no limit. The check runs after every line, so reading stops as
                ' soon as the sum passes the limit.
-               If 0 < nudFunde.Value AndAlso iTagFnd(0) + iTagFnd(1) + iTagFnd(2) + iTagFnd(3) > nudFunde.Value Then
+               If 0 < nudFunde.Value AndAlso iTagFnd.Sum() > nudFunde.Value Then
                   boFund = True     '### Abbruch
                   oFiR.Close()
                   ' Aborting skips the output of this file and of all files not yet read; the
@@ -295,7 +295,7 @@ SuchNext1:
          End If
 SucheZuende:
          oFiR.Close()
-         iCntFileFnd = iTagFnd(0) + iTagFnd(1) + iTagFnd(2) + iTagFnd(3)
+         iCntFileFnd = iTagFnd.Sum()
          If iCntFileFnd = 0 Then
             Select Case iRet
                Case 0
@@ -521,6 +521,9 @@ SucheAbbruch:
                      sAus(1) = ""
                      sAus(2) = ""
                      sAus(3) = ""
+                     ' CheckMissTag and CheckMultiTag read from the line after j, so j steps back one
+                     ' line for them to see this first level-1 line too.
+                     j -= 1
                      CheckMissTag(i, sTagSrchN(i, 0, 0), j)
                      ' A -1 left in iBfnd by CheckMissTag ends this row for the record; any other
                      ' value moves on to the next level-1 line.
@@ -532,6 +535,7 @@ SucheAbbruch:
                      sAus(1) = ""
                      sAus(2) = ""
                      sAus(3) = ""
+                     j -= 1
                      CheckMultiTag(i, sTagSrchN(i, 0, 0), j)
                   ElseIf s1TagSkip(i) = "" OrElse s1TagSkip(i).IndexOf(";" & sTag & ";") <= -1 Then   ''' not in SKIP-list
                      ' "1 *" makes the row match every level-1 tag.

@@ -14,9 +14,9 @@ Partial Public Class FrmGedTagSearch
         Dim j As Char = sLvl.Chars(0)
         CheckLvl3N = False
 
-        If sTagSrchN(idx, 1, 1) = "-" Then
+        If sTagSrchN(idx, 2, 1) = "-" Then
             iBfnd = iB
-            CheckMissTag(idx, sTagSrchN(idx, 1, 0), iB)
+            CheckMissTag(idx, sTagSrchN(idx, 2, 0), iB)
             Exit Function
         End If
 
