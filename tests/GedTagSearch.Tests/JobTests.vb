@@ -11,6 +11,19 @@ Public Class JobTests
     End Function
 
     <Fact>
+    Sub Messages_EveryTextTheFormReadsStandsInGermanAndEnglish()
+        Using frm As New TestForm
+            For Each boDe As Boolean In {True, False}
+                frm.Run("GetLngData", boDe)
+                For Each i As Integer In Enumerable.Range(0, 59).Except({36, 40, 41})
+                    Assert.False(String.IsNullOrWhiteSpace(frm.Ms(i)), "lMs(" & i & ")")
+                Next
+                Assert.Equal(boDe, frm.Ms(26).Contains("Lizenz"))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Sub J2_Restore_LoadsLastControlFileAndExclusionLists()
         Using frm As New TestForm, frmOld As New TestForm
             frmOld("txtFiNa").Text = "meier"
