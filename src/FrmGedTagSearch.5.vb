@@ -348,7 +348,7 @@ SucheZuende:
       Next
 SucheAbbruch:
       lstResult.Items.Add("")
-      WriteScrnLog(Base.InsDat(lMs(34), iFileSel - aFileNoFnd.Count, iFileSel, "", "")) 'xxx von yyy Datei(en) haben Suchsätze
+      WriteScrnLog(Base.InsDat(lMs(34), iFileSel - aFileNoFnd.Count - aFNoHead.Count - aFHead.Count, iFileSel, "", "")) 'xxx von yyy Datei(en) haben Suchsätze
       For i = 0 To iTagZei
          If 0 < sTagTypeOut(i).Length Then
             WriteScrnLog(Base.IntOut(iTagFndT(i)).PadLeft(8) & " x  " & sTagTypeOut(i) & ": " & sTagKomb(i))

@@ -162,6 +162,7 @@ Public Class SearchTests
             Assert.Matches(Regex.Escape(frm("Base").InsDat(frm.Ms(19), 1)) & "\n   \S*leer.ged", sOut)
             Assert.Matches(Regex.Escape(frm("Base").InsDat(frm.Ms(20), 1)) & "\n   \S*text.ged", sOut)
             Assert.DoesNotContain(frm("Base").InsDat(frm.Ms(53), 1), sOut)
+            Assert.Contains(frm("Base").InsDat(frm.Ms(34), 1, 3), sOut)
         End Using
     End Sub
 
