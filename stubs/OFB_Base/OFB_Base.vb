@@ -65,11 +65,13 @@ Public Class OFB_Base
 
     ''' <summary>
     ''' Opens the file in the editor, or in the system's default program where none is set: xdg-open off
-    ''' Windows, as Mono's Process.Start opens no documents.
+    ''' Windows, as Mono's Process.Start opens no documents. The program gets the name as this system
+    ''' writes it: only Mono maps "\" to "/".
     ''' </summary>
     Public Sub EditFile(ByVal sFile As String, ByVal sEditor As String, ByVal sCaption As String, ByVal sErrTxt As String)
         Try
             If Not File.Exists(sFile) Then Throw New FileNotFoundException(sFile)
+            sFile = sFile.Replace("\"c, Path.DirectorySeparatorChar)
             If String.IsNullOrEmpty(sEditor) AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then sEditor = "xdg-open"
             If String.IsNullOrEmpty(sEditor) Then
                 Process.Start(sFile)

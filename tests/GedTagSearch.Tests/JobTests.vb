@@ -206,11 +206,11 @@ Public Class JobTests
         End Using
     End Sub
 
-    ''' <summary>A program on PATH in place of the editor or the system's opener; it notes the file it gets.</summary>
+    ''' <summary>A program on PATH in place of the editor or the system's opener; it notes the file it gets where that file exists.</summary>
     Private Shared Function FakeProgram(sDir As String, sName As String) As String
         Directory.CreateDirectory(sDir & "/bin")
         Dim sProg As String = sDir & "/bin/" & sName
-        File.WriteAllText(sProg, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & sDir & "/opened""" & vbLf)
+        File.WriteAllText(sProg, "#!/bin/sh" & vbLf & "test -f ""$1"" && echo ""$1"" > """ & sDir & "/opened""" & vbLf)
         Process.Start("chmod", "+x """ & sProg & """").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", sDir & "/bin:" & Environment.GetEnvironmentVariable("PATH"))
         Return sProg
@@ -227,11 +227,11 @@ Public Class JobTests
     <Fact>
     Sub J13_EditLog_OpensLogInLogEditor()
         Using frm As New TestForm
-            File.WriteAllText(frm.Dir & "/GedTagSearch.log", "log")
-            frm("sFiLog") = frm.Dir & "/GedTagSearch.log"
+            frm.Row(1, "I", " ", "1 SEX")
+            frm.Search()
             frm("sLogTxtEdit") = FakeProgram(frm.Dir, "editor")
             frm.Press("CmdEditLog_Click")
-            Assert.Equal(frm.Dir & "/GedTagSearch.log", Opened(frm.Dir))
+            Assert.Equal(frm.Dir & "/ged/GedTagSearch.log", Opened(frm.Dir))
         End Using
     End Sub
 
@@ -245,7 +245,7 @@ Public Class JobTests
             Assert.Equal(Color.Red, frm("tssLabel").ForeColor)
             frm("sAppDir") = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
             frm.Press("CmdHilfe_Click")
-            Assert.Equal(frm("sAppDir") & "/" & frm.Ms(51), Opened(frm.Dir).Replace("\", "/"))
+            Assert.Equal(frm("sAppDir") & "/" & frm.Ms(51), Opened(frm.Dir))
         End Using
     End Sub
 
