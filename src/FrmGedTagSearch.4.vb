@@ -312,10 +312,10 @@ Partial Public Class FrmGedTagSearch
         ' Validity is read back from background colour names: "Control" and "Window" are the names
         ' of those system colours, and "Pink" or any other colour fails the check.
         IsReady4Start = txtStartFold.BackColor.Name = "Control" AndAlso txtFiNa.BackColor.Name = "Window" AndAlso txtFiNa.Text.Length > 0
-        ' AndAlso binds tighter than OrElse, so there are two ways to pass: tag 1 is filled and
-        ' the record combos are valid, or tag 1 is empty, a header check is set, and all tag
-        ' fields are valid.
-        IsReady4Start = IsReady4Start AndAlso txtTag11.BackColor.Name = "Window" AndAlso txtTag11.Text.Length > 0 AndAlso
+        ' With the checks above passed, there are two ways to pass: tag 1 is filled and the
+        ' record combos are valid, or tag 1 is empty, a header check is set, and all tag fields
+        ' are valid.
+        IsReady4Start = IsReady4Start AndAlso (txtTag11.BackColor.Name = "Window" AndAlso txtTag11.Text.Length > 0 AndAlso
             cmbRec11.BackColor.Name = "Window" AndAlso cmbRec12.BackColor.Name = "Window" AndAlso
             cmbRec22.BackColor.Name = "Window" AndAlso cmbRec32.BackColor.Name = "Window" AndAlso
             cmbRec42.BackColor.Name = "Window" AndAlso cmbRec52.BackColor.Name = "Window" AndAlso
@@ -326,7 +326,7 @@ Partial Public Class FrmGedTagSearch
             txtTag31.BackColor.Name = "Window" AndAlso txtTag32.BackColor.Name = "Window" AndAlso txtTag33.BackColor.Name = "Window" AndAlso txtTag34.BackColor.Name = "Window" AndAlso
             txtTag41.BackColor.Name = "Window" AndAlso txtTag42.BackColor.Name = "Window" AndAlso txtTag43.BackColor.Name = "Window" AndAlso txtTag44.BackColor.Name = "Window" AndAlso
             txtTag51.BackColor.Name = "Window" AndAlso txtTag52.BackColor.Name = "Window" AndAlso txtTag53.BackColor.Name = "Window" AndAlso txtTag54.BackColor.Name = "Window" AndAlso
-            txtTag61.BackColor.Name = "Window" AndAlso txtTag62.BackColor.Name = "Window" AndAlso txtTag63.BackColor.Name = "Window" AndAlso txtTag64.BackColor.Name = "Window"
+            txtTag61.BackColor.Name = "Window" AndAlso txtTag62.BackColor.Name = "Window" AndAlso txtTag63.BackColor.Name = "Window" AndAlso txtTag64.BackColor.Name = "Window")
     End Function
 
 

@@ -189,6 +189,10 @@ Public Class JobTests
             Assert.Contains(frm.Ms(46), File.ReadAllText(frm.Dir & "/ged/GedTagSearch.log"))
             frm.Search("nix")
             Assert.Equal(frm.Tss(frm("Base").InsDat(frm.Ms(1), frm("txtStartFold").Text)), frm.Status)
+            ' An empty file name fails the check even where a header check could pass it.
+            frm("txtTag11").Text = ""
+            frm.Search("")
+            Assert.Equal(frm.Tss(frm.Ms(4)), frm.Status)
         End Using
     End Sub
 
