@@ -333,6 +333,8 @@ Partial Public Class FrmGedTagSearch
     Private Sub InitSearch()
 
         sStartPath = txtStartFold.Text
+        ' A typed folder may lack the closing "\" that subfolders and the log name are joined to.
+        If Not sStartPath.EndsWith("\") Then sStartPath &= "\"
         If txtSubFold.Text.Length = 0 Then
             iSubPath = 0
         Else

@@ -189,6 +189,13 @@ Public Class JobTests
             Assert.Contains(frm.Ms(46), File.ReadAllText(frm.Dir & "/ged/GedTagSearch.log"))
             frm.Search("nix")
             Assert.Equal(frm.Tss(frm("Base").InsDat(frm.Ms(1), frm("txtStartFold").Text)), frm.Status)
+            ' A typed start folder without a closing "\" and a listed subfolder.
+            frm("txtStartFold").Text = frm.Dir & "\ged"
+            frm("txtSubFold").Text = "sub"
+            File.Delete(frm.Dir & "/ged/GedTagSearch.log")
+            frm.Search("b")
+            Assert.Equal({"b.ged"}, frm.Items("clbFile").Select(Function(s) Path.GetFileName(s.Replace("\", "/"))).ToArray())
+            Assert.True(File.Exists(frm.Dir & "/ged/GedTagSearch.log"))
             ' An empty file name fails the check even where a header check could pass it.
             frm("txtTag11").Text = ""
             frm.Search("")
