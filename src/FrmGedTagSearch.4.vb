@@ -97,10 +97,6 @@ Partial Public Class FrmGedTagSearch
                 sUgtsFile = fileSave.FileName
                 txtGtsDatei.Text = Base.BuildShortPath(sUgtsFile, txtGtsDatei.Width, txtGtsDatei.Font)
                 PutUgtsData()
-
-                ' Resetting the snapshot after saving means the change check compares against the
-                ' state just written.
-                sMaskOld = TransMaskUgtsData()
             Else
                 WriteTss(lMs(9))
             End If
@@ -217,6 +213,10 @@ Partial Public Class FrmGedTagSearch
         oFiW.WriteLine(lMs(5) + "2.3.2" + "¤" + TransMaskUgtsData())
 
         oFiW.Close()
+
+        ' Resetting the snapshot only once the file is written means the change check compares
+        ' against the state just written, and a failed save still counts as changed.
+        sMaskOld = TransMaskUgtsData()
 
         WriteTss(lMs(48))
 

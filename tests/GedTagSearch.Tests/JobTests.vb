@@ -144,6 +144,13 @@ Public Class JobTests
             Assert.Equal(frm.Ms(5) & "2.3.2" & "¤" & frm.Run("TransMaskUgtsData"), sLine)
             Assert.Contains("¤Müller¤", sLine)
             Assert.Equal(frm.Tss(frm.Ms(48)), frm.Status)
+            ' Saving over a file that another program holds open keeps the settings counted as changed.
+            frm("sMaskOld") = ""
+            Using dlg As New Dialogs(DialogResult.OK), oLock As New FileStream(frm("sUgtsFile"), FileMode.Open, FileAccess.Read, FileShare.None)
+                frm.Run("UgtsSpeicher")
+                Assert.StartsWith(frm.Ms(8) & "|", dlg.Seen.Last())
+            End Using
+            Assert.Equal("", frm("sMaskOld"))
         End Using
     End Sub
 

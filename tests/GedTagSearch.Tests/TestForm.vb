@@ -101,13 +101,14 @@ Friend Class TestForm
     End Function
 End Class
 
-''' <summary>Answers each modal dialog the code opens while it lives, and keeps caption and text.</summary>
+''' <summary>Answers each modal dialog the code opens while it lives, OK through its accept button as a click does, and keeps caption and text.</summary>
 Friend Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly oAnswer As DialogResult
     Private WithEvents oTimer As New Timer With {.Interval = 50}
+    Private ReadOnly oAnswered As New HashSet(Of Form)
 
     Public Sub New(answer As DialogResult)
         oAnswer = answer
@@ -116,9 +117,9 @@ Friend Class Dialogs
 
     Private Sub OTimer_Tick(sender As Object, e As EventArgs) Handles oTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Modal Then
+            If f.Modal AndAlso oAnswered.Add(f) Then
                 Seen.Add(f.Text & "|" & f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f))
-                f.DialogResult = oAnswer
+                If oAnswer = DialogResult.OK AndAlso f.AcceptButton IsNot Nothing Then f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick)) Else f.DialogResult = oAnswer
             End If
         Next
     End Sub
