@@ -104,7 +104,8 @@ Partial Public Class FrmGedTagSearch
         txtStartFold.Text = sTxtA(1)
         txtSubFold.Text = sTxtA(2)
         txtFiNa.Text = sTxtA(3)
-        sTxt = sTxtA(4)
+        ' An empty field pads to "1", the subfolder box's default.
+        sTxt = sTxtA(4).PadRight(1, "1"c)
         ' Two characters hold the output choice and the subfolder flag, while a single character
         ' is only the subfolder flag. Field 9 below sets the output buttons again, so its value
         ' decides the final choice.
