@@ -210,7 +210,7 @@ Partial Public Class FrmGedTagSearch
         End Try
 
         ' The line is the prefix from lMs(5), then the version, then "¤", then the mask.
-        oFiW.WriteLine(lMs(5) + "2.3.2" + "¤" + TransMaskUgtsData())
+        oFiW.WriteLine(lMs(5) + PgmVers + "¤" + TransMaskUgtsData())
 
         oFiW.Close()
 

@@ -31,7 +31,7 @@ Partial Public Class FrmGedTagSearch
                 End
         End Select
         Base.GetBaseSetting(sIniDir, sAppDir, sTextTxtEdit, sLogTxtEdit, sBaseDir, 0)
-        lblVersion.Text = "Version: 2.3.2"
+        lblVersion.Text = "Version: " & PgmVers
         sFiLog = ""
         '
         InitFormData()
