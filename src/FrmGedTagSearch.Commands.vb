@@ -144,7 +144,6 @@ Partial Public Class FrmGedTagSearch
 
         ' Originaldatei überprüfen und ggf. erneuern
         Dim boSaveAfterReading As Boolean = Base.IsLastSaveOlderThan(iDaysSave, sUgtsFile)
-        Dim boSave As Boolean
 
         ' The file is converted first because it is then read as UTF-8.
         Base.CheckAndConvert2Utf8N(sUgtsFile, True)
@@ -154,15 +153,14 @@ Partial Public Class FrmGedTagSearch
 
         oFiR = New IO.StreamReader(sUgtsFile, System.Text.Encoding.UTF8)
         ' All settings are held on the first line, so only that line is read.
-        Dim sData As String = oFiR.ReadLine()
-        TransData(sData)
+        TransData(oFiR.ReadLine())
         oFiR.Close()
 
         sMaskOld = TransMaskUgtsData()
 
         ' Files whose last save is older than iDaysSave days are written again, with the current
         ' version prefix.
-        If boSaveAfterReading OrElse boSave Then PutUgtsData()
+        If boSaveAfterReading Then PutUgtsData()
 
         Refresh()
 
@@ -265,8 +263,7 @@ Partial Public Class FrmGedTagSearch
             If chkOther.Checked Then sTxt += vbCrLf + chkOther.Text
             sTxt += lMs(17)  ' "Diese Dateien werden nach den hier angegebenen Steuerangaben durchsucht"
 
-            Dim btn As DialogResult = MessageBox.Show(sTxt, lMs(18), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-            If Not btn = DialogResult.Yes Then
+            If Not MessageBox.Show(sTxt, lMs(18), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
                 WriteTss(lMs(9))
                 Exit Sub
             End If

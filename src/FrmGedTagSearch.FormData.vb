@@ -37,7 +37,7 @@ Partial Public Class FrmGedTagSearch
         InitFormData()
         clbFile.Items.Clear()
         lstResult.Items.Clear()
-        lblCheck.Text = Base.InsDat(lMs(55), CStr(0), CStr(0), "", "")
+        lblCheck.Text = Base.InsDat(lMs(55), "0", "0", "", "")
         sUgtsFile = ""
         ' The first line of the ini file is the path of the saved search file, which is loaded
         ' only if that file exists.

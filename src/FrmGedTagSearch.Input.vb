@@ -4,14 +4,13 @@ Partial Public Class FrmGedTagSearch
    Inherits System.Windows.Forms.Form
 
    ''' <summary>
-   ''' Swaps the level whose first tag box last had focus with the level above it. Max keeps a
-   ''' negative bStdFocus from making CByte throw. Values 0 and 1 match no case and do nothing,
-   ''' since the top level has nothing above it.
+   ''' Swaps the level whose first tag box last had focus with the level above it. Values 0 and 1
+   ''' match no case and do nothing, since the top level has nothing above it.
    ''' </summary>
    Private Sub CmdSortColUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSortColUp.Click
       'tauscht die Tag Ebene nach oben
 
-      Select Case CByte(Max(0, bStdFocus))
+      Select Case bStdFocus
 
          Case 2 ' Focus ist auf Tag2...
             Move_To(cmbRec21, cmbRec22, txtTag21, txtTag22, txtTag23, txtTag24,
@@ -108,10 +107,9 @@ Partial Public Class FrmGedTagSearch
       sMaskNew = TransMaskUgtsData()
       If sMaskOld <> sMaskNew Then
          'soll die UgtsMaske geändert werden?
-         Dim Msg As DialogResult = MessageBox.Show(Base.InsDat(lMs(57), "ugts"),
-                                                   lMs(58) + " ugts-" + lMs(14),
-                                                   MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-         If Msg = Windows.Forms.DialogResult.Yes Then
+         If MessageBox.Show(Base.InsDat(lMs(57), "ugts"),
+                            lMs(58) + " ugts-" + lMs(14),
+                            MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             'Eingabe in UgtsMaske übernehmen, wenn YES
             UgtsSpeicher()
          Else

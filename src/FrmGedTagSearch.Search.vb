@@ -355,11 +355,10 @@ SucheAbbruch:
             If 0 < sTagJoSum(i).Length Then
                ' sTagJoSum and sAnzJoSum are parallel lists and must have the same number of
                ' entries.
-               Dim as0T() As String = sTagJoSum(i).Split("¤"c)
-               Dim iL As Integer = as0T.Length
+               Dim as0N() As String = sTagJoSum(i).Split("¤"c)            'Tag
+               Dim iL As Integer = as0N.Length
                ' Each tag is paired with its count so sorting by tag keeps them together.
                Dim as0NN(1, iL - 1) As String '0 = Tag, 1 = Anz
-               Dim as0N() As String = sTagJoSum(i).Split("¤"c)            'Tag
                Dim as0Na() As String = sAnzJoSum(i).Split("¤"c)           'Anz
                For j = 0 To iL - 1
                   as0NN(0, j) = as0N(j)
