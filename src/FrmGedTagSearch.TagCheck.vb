@@ -11,7 +11,7 @@ Partial Public Class FrmGedTagSearch
         ' When level 1 is a "2 TYPE" line and level 2 also starts with "2 ", the search runs over
         ' sibling level-2 lines instead of level-3 lines.
         Dim sLvl As String = IIf(sTagSrchN(idx, 1, 0).StartsWith("2 TYPE") AndAlso sTagSrchN(idx, 2, 0).StartsWith("2 "), "2 ", "3 ")
-        Dim j As Char = sLvl.Chars(0)
+        Dim cLvl As Char = sLvl.Chars(0)
         CheckLvl3N = False
 
         If sTagSrchN(idx, 2, 1) = "-" Then
@@ -21,9 +21,9 @@ Partial Public Class FrmGedTagSearch
         End If
 
         ' The scan stays inside the current subtree while the next line's level digit is at least
-        ' j. The digits are compared as characters, so levels must be single digits. Checking iB <
-        ' iBuff - 1 keeps iB + 1 inside the buffer.
-        While iB < iBuff - 1 AndAlso j <= sBuff(iB + 1).Chars(0)
+        ' cLvl. The digits are compared as characters, so levels must be single digits. Checking
+        ' iB < iBuff - 1 keeps iB + 1 inside the buffer.
+        While iB < iBuff - 1 AndAlso cLvl <= sBuff(iB + 1).Chars(0)
             iB += 1
             If sBuff(iB).StartsWith(sLvl) Then
                 CheckLvl3N = False
@@ -140,11 +140,11 @@ Partial Public Class FrmGedTagSearch
     End Function
 
     Private Sub CheckMissTag(idx As Integer, sMissTag As String, ByRef iB As Integer)
-        Dim j As Char = sMissTag.Chars(0)
+        Dim cLvl As Char = sMissTag.Chars(0)
         Dim boFnd As Boolean = True
 
         ' An empty subtree leaves boFnd True, so the tag counts as missing.
-        While iB < iBuff - 1 AndAlso j <= sBuff(iB + 1).Chars(0)
+        While iB < iBuff - 1 AndAlso cLvl <= sBuff(iB + 1).Chars(0)
             iB += 1
             If sBuff(iB).StartsWith(sMissTag) Then
                 boFnd = False
@@ -165,7 +165,7 @@ Partial Public Class FrmGedTagSearch
     ''' </summary>
     Private Sub CheckMultiTag(idx As Integer, sMultiTag As String, ByRef iB As Integer)
         Dim iFnd As Integer
-        Dim j As Char = sMultiTag.Chars(0)
+        Dim cLvl As Char = sMultiTag.Chars(0)
         Dim aTmp As New System.Collections.ArrayList
         Dim aAnz As New System.Collections.ArrayList
         Dim aZ As New System.Collections.ArrayList
@@ -177,7 +177,7 @@ Partial Public Class FrmGedTagSearch
         ' "1 *" stands for every level-1 tag.
         If sMultiTag = "1 *" Then sMultiTag = "1 "
 
-        While iB < iBuff - 1 AndAlso j <= sBuff(iB + 1).Chars(0)
+        While iB < iBuff - 1 AndAlso cLvl <= sBuff(iB + 1).Chars(0)
             iB += 1
             If sBuff(iB).StartsWith(sMultiTag) Then
                 Dim sTag = Base.GetTag(sBuff(iB))
@@ -215,7 +215,7 @@ Partial Public Class FrmGedTagSearch
 
     Private Sub CheckMultiTag2(idx As Integer, sMultiTag As String, ByRef iB As Integer)
         Dim iFnd As Integer
-        Dim j As Char = sMultiTag.Chars(0)
+        Dim cLvl As Char = sMultiTag.Chars(0)
         Dim iBSave As Integer = iB
 
         Dim aTmp As New System.Collections.ArrayList
@@ -226,7 +226,7 @@ Partial Public Class FrmGedTagSearch
         aAnz.Clear()
         aZ.Clear()
 
-        While iB < iBuff - 1 AndAlso j <= sBuff(iB + 1).Chars(0)
+        While iB < iBuff - 1 AndAlso cLvl <= sBuff(iB + 1).Chars(0)
             iB += 1
             If sBuff(iB).StartsWith(sMultiTag) Then
                 Dim sTag = Base.GetTag(sBuff(iB))
