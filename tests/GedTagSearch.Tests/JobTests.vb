@@ -24,7 +24,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J2_Restore_LoadsLastControlFileAndExclusionLists()
+    Sub Restore_LoadsLastControlFileAndExclusionLists()
         Using frm As New TestForm, frmOld As New TestForm
             frmOld("txtFiNa").Text = "meier"
             frmOld.Row(1, "I", " ", "1 SEX U")
@@ -44,7 +44,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J3_StartFolder_EmptyMissingForbiddenOrGood()
+    Sub StartFolder_EmptyMissingForbiddenOrGood()
         Using frm As New TestForm
             Directory.CreateDirectory(frm.Dir & "/Desktop")
             For Each c In {({"", frm.Ms(3) & frm.Ms(10)}), ({frm.Dir & "\fehlt\", frm.Ms(3) & frm.Ms(11)}), ({frm.Dir & "\Desktop\", frm.Ms(16)})}
@@ -63,7 +63,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J4_SearchRows_EnableAndMarkBoxes()
+    Sub SearchRows_EnableAndMarkBoxes()
         Using frm As New TestForm
             Assert.Equal(Color.Pink, frm("cmbRec11").BackColor)
             Assert.False(frm("txtTag11").Enabled)
@@ -92,7 +92,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J5_Clear_OneRowOrAll()
+    Sub Clear_OneRowOrAll()
         Using frm As New TestForm
             frm.Row(1, "I", " ", "1 SEX")
             frm.Row(6, "F", "I", "1 MARR", "2 TYPE")
@@ -105,7 +105,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J6_MoveUp_SwapsFocusedRowWithRowAbove()
+    Sub MoveUp_SwapsFocusedRowWithRowAbove()
         Using frm As New TestForm
             frm.Row(1, "I", " ", "1 SEX")
             frm.Row(2, "F", "I", "1 MARR", "2 TYPE")
@@ -117,7 +117,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J7_New_ResetsToDefaults()
+    Sub New_ResetsToDefaults()
         Using frm As New TestForm
             frm("txtFiNa").Text = "meier"
             frm.Row(1, "I", " ", "1 SEX")
@@ -135,7 +135,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J8_Save_WritesOneUtf8Line()
+    Sub Save_WritesOneUtf8Line()
         Using frm As New TestForm
             frm("txtFiNa").Text = "Müller"
             frm.Row(1, "I", " ", "1 SEX U")
@@ -155,7 +155,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J9_Load_ConvertsOldAnsiFileAndSavesItAgain()
+    Sub Load_ConvertsOldAnsiFileAndSavesItAgain()
         Using frm As New TestForm
             Dim sFile As String = frm.Dir & "/alt.ugts"
             File.WriteAllText(sFile, "GedTagSearch 2.0.9¤" & frm.Dir & "\ged\¤¤Müller¤1¤1000¤0100¤1 SEX;;;;;;;;;;;;;;;;;;;;;;;¤00000000000¤2¤7",
@@ -186,7 +186,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J10_FindFiles_ListsMatchingFilesLessExcluded()
+    Sub FindFiles_ListsMatchingFilesLessExcluded()
         Using frm As New TestForm
             ListFiles(frm)
             Dim sItems = frm.Items("clbFile").Select(Function(s) Path.GetFileName(s.Replace("\", "/"))).ToArray()
@@ -211,7 +211,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J11_ChooseFiles_CheckAllAndCounter()
+    Sub ChooseFiles_CheckAllAndCounter()
         Using frm As New TestForm
             ListFiles(frm)
             frm.Press("CmdCheck_Click")
@@ -243,7 +243,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Sub J13_EditLog_OpensLogInLogEditor()
+    Sub EditLog_OpensLogInLogEditor()
         Using frm As New TestForm
             frm.Row(1, "I", " ", "1 SEX")
             frm.Search()
@@ -254,7 +254,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J14_Help_OpensHelpFileOrSaysItIsMissing()
+    Sub Help_OpensHelpFileOrSaysItIsMissing()
         Using frm As New TestForm
             FakeProgram(frm.Dir, "xdg-open")
             frm("sAppDir") = frm.Dir & "/app"
@@ -268,7 +268,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J15_Info_ShowsIniFilePath()
+    Sub Info_ShowsIniFilePath()
         Using frm As New TestForm, dlg As New Dialogs(DialogResult.OK)
             frm.Press("CmdInfo_Click")
             Assert.Equal({frm.Ms(15) & "|" & frm.Dir & "\GedTagSearch.ini"}, dlg.Seen)
@@ -276,7 +276,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J16_Close_AsksToSaveAndWritesIniFile()
+    Sub Close_AsksToSaveAndWritesIniFile()
         Using frm As New TestForm
             frm("sUgtsFile") = frm.Dir & "/last.ugts"
             frm("sMaskOld") = frm.Run("TransMaskUgtsData")
@@ -291,7 +291,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J17_Examples_InputsStandBesideEachDescription()
+    Sub Examples_InputsStandBesideEachDescription()
         Using frm As New TestForm
             Dim sLines() As String = frm("lblTagXmp1").Text.Replace(vbCr, "").Split(ChrW(10))
             Dim dLine As Double = frm("lblTagXmp1").Height / sLines.Length
@@ -305,7 +305,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J18_Resize_WidensTagBoxesInAlignedColumns()
+    Sub Resize_WidensTagBoxesInAlignedColumns()
         Using frm As New TestForm
             frm("grpTags").Width += 100
             Dim iW As Integer = frm("txtTag11").Width
@@ -323,7 +323,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J19_OutputOptions_EnableTagOutputAndPanel()
+    Sub OutputOptions_EnableTagOutputAndPanel()
         Using frm As New TestForm
             frm("rdbZeilNr").Checked = True
             Assert.True(frm("chkTagOut").Enabled)

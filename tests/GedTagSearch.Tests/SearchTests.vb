@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-''' <summary>J12, the tag search, on Data/test.ged, and the rules it rests on.</summary>
+''' <summary>The tag search, on Data/test.ged, and the rules it rests on.</summary>
 Public Class SearchTests
 
     ''' <summary>The xrefs of the hit lines, in the order found.</summary>
@@ -17,7 +17,7 @@ Public Class SearchTests
     End Function
 
     <Fact>
-    Sub J12_Search_ScansCheckedFilesIntoResultListAndLog()
+    Sub Search_ScansCheckedFilesIntoResultListAndLog()
         Using frm = NewForm()
             frm.UseGed("zwei.ged|" & File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "test.ged")))
             frm.Row(1, "I", " ", "1 SEX U")
@@ -34,7 +34,7 @@ Public Class SearchTests
 
     ''' <summary>Each example of the Beispiele tab, typed in as lblTagXmp1 shows it, finds what its label says.</summary>
     <Fact>
-    Sub J12_Examples_FindWhatTheirTextSays()
+    Sub Examples_FindWhatTheirTextSays()
         Dim expected As New Dictionary(Of Integer, String()) From {
             {21, {"@F1@"}}, {22, {"@I3@", "@F1@"}}, {23, {"@I1@", "@I2@", "@I3@", "@I4@"}}, {24, {"@I2@"}},
             {25, {"@I3@"}}, {29, {"@I1@"}}, {26, {"@I1@"}}, {27, {"@I3@", "@F2@"}}, {28, {"@S1@"}}}
