@@ -121,7 +121,7 @@ Partial Class FrmGedTagSearch
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.lblVersion = New System.Windows.Forms.Label()
         Me.fileLade = New System.Windows.Forms.OpenFileDialog()
-        Me.fbdFolderDel = New System.Windows.Forms.FolderBrowserDialog()
+        Me.fbdStartFold = New System.Windows.Forms.FolderBrowserDialog()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.ToolTip2 = New System.Windows.Forms.ToolTip(Me.components)
         Me.prbMain = New System.Windows.Forms.ProgressBar()

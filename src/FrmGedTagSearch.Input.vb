@@ -466,12 +466,12 @@ Partial Public Class FrmGedTagSearch
       WriteTss("")
       ' An empty field leaves the dialog's SelectedPath as it was.
       If txtStartFold.Text.Length > 0 Then
-         fbdFolderDel.SelectedPath = Base.BuildPath(txtStartFold.Text)
+         fbdStartFold.SelectedPath = Base.BuildPath(txtStartFold.Text)
       End If
-      If fbdFolderDel.ShowDialog() = Windows.Forms.DialogResult.OK Then
+      If fbdStartFold.ShowDialog() = Windows.Forms.DialogResult.OK Then
          ' The chosen path is stored with a trailing backslash. Base.BuildPath is applied to the
          ' field text before it is given back to the dialog.
-         txtStartFold.Text = fbdFolderDel.SelectedPath + "\"
+         txtStartFold.Text = fbdStartFold.SelectedPath + "\"
          txtStartFold.BackColor = SystemColors.Control
       Else
          ' Cancelling marks the folder pink even if a folder was already entered.

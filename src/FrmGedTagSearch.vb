@@ -204,7 +204,7 @@ Partial Public Class FrmGedTagSearch
     Friend WithEvents cmdClose As System.Windows.Forms.Button
     Friend WithEvents lblVersion As System.Windows.Forms.Label
     Friend WithEvents fileLade As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents fbdFolderDel As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents fbdStartFold As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents txtFiNa As System.Windows.Forms.TextBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
