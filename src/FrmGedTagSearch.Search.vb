@@ -169,14 +169,14 @@ Partial Public Class FrmGedTagSearch
       Dim s1 As String      'Satz-Anfang
       Dim sFiNam0 As String
 
-      Dim aFNoHead As New ArrayList
-      Dim aFHead As New ArrayList
+      Dim aFEmpty As New ArrayList
+      Dim aFNoGed As New ArrayList
 
       ' The buffer starts with 31 slots and only grows; its size is kept from file to file.
       iMaxBuf = 30
       ReDim sBuff(iMaxBuf)
-      aFNoHead.Clear()
-      aFHead.Clear()
+      aFEmpty.Clear()
+      aFNoGed.Clear()
       prbMain.Visible = True
       For i = 0 To iTagZei
          iTagFndT(i) = 0
@@ -301,9 +301,9 @@ SucheZuende:
                Case 0
                   aFileNoFnd.Add(sGedFile)
                Case 19
-                  aFNoHead.Add(sGedFile)
+                  aFEmpty.Add(sGedFile)
                Case 20
-                  aFHead.Add(sGedFile)
+                  aFNoGed.Add(sGedFile)
             End Select
          End If
          ' In count-only mode totals are collected for every row; otherwise only rows with an
@@ -348,7 +348,7 @@ SucheZuende:
       Next
 SucheAbbruch:
       lstResult.Items.Add("")
-      WriteScrnLog(Base.InsDat(lMs(34), iFileSel - aFileNoFnd.Count - aFNoHead.Count - aFHead.Count, iFileSel, "", "")) 'xxx von yyy Datei(en) haben Suchsätze
+      WriteScrnLog(Base.InsDat(lMs(34), iFileSel - aFileNoFnd.Count - aFEmpty.Count - aFNoGed.Count, iFileSel, "", "")) 'xxx von yyy Datei(en) haben Suchsätze
       For i = 0 To iTagZei
          If 0 < sTagTypeOut(i).Length Then
             WriteScrnLog(Base.IntOut(iTagFndT(i)).PadLeft(8) & " x  " & sTagTypeOut(i) & ": " & sTagKomb(i))
@@ -397,20 +397,20 @@ SucheAbbruch:
             WriteScrnLog("   " & aFileNoFnd(i).ToString)
          Next
       End If
-      If aFNoHead.Count > 0 Then    '#### Anzahl Funde je Datei ausgeben
+      If aFEmpty.Count > 0 Then    '#### Anzahl Funde je Datei ausgeben
          WriteScrnLog("")
          WriteScrnLog("###")
-         WriteScrnLog(Base.InsDat(lMs(19), aFNoHead.Count, "", "", ""))       'Die folgenden Dateien waren komplett leer => keine Ausgabe
-         For i = 0 To aFNoHead.Count - 1
-            WriteScrnLog("   " & aFNoHead(i).ToString)
+         WriteScrnLog(Base.InsDat(lMs(19), aFEmpty.Count, "", "", ""))       'Die folgenden Dateien waren komplett leer => keine Ausgabe
+         For i = 0 To aFEmpty.Count - 1
+            WriteScrnLog("   " & aFEmpty(i).ToString)
          Next
       End If
-      If aFHead.Count > 0 Then    '#### Anzahl Funde je Datei ausgeben
+      If aFNoGed.Count > 0 Then    '#### Anzahl Funde je Datei ausgeben
          WriteScrnLog("")
          WriteScrnLog("###")
-         WriteScrnLog(Base.InsDat(lMs(20), aFHead.Count, "", "", ""))         'Die folgenden Dateien waren keine GEDCOM-Dateien => keine Ausgabe
-         For i = 0 To aFHead.Count - 1
-            WriteScrnLog("   " & aFHead(i).ToString)
+         WriteScrnLog(Base.InsDat(lMs(20), aFNoGed.Count, "", "", ""))         'Die folgenden Dateien waren keine GEDCOM-Dateien => keine Ausgabe
+         For i = 0 To aFNoGed.Count - 1
+            WriteScrnLog("   " & aFNoGed(i).ToString)
          Next
       End If
       WriteScrnLog(Now & lMs(22))  'Datei-Auswertung beendet
